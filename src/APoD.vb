@@ -260,6 +260,7 @@ Partial Public Class APoD
     'Image setup
     Public Function getImgSrc()
         Try
+            isVideo = False
             'Getting Image's Source Path
             If doc IsNot Nothing Then 'document access for getting image tag
                 For Each all As HtmlElement In doc.GetElementsByTagName("img") 'finding Image
@@ -305,7 +306,6 @@ Partial Public Class APoD
             ElseIf isVideo = False Then
                 getPic() 'gets low resolution or pic for further action
             End If
-            isVideo = False
 
             'Translate Language Support ============
             If My.Settings.lang <> "en" Then

@@ -105,7 +105,7 @@ Public Class Settings
             'Set Selected Language
             Dim objIndex As Integer = 0
             For i As Integer = 0 To setLang.Items.Count
-                If (InStr(setLang.Items.Item(i), My.Settings.lang)) Then
+                If (Split(setLang.Items.Item(i), ",")(0) = My.Settings.lang) Then
                     objIndex = i
                     Exit For
                 End If
