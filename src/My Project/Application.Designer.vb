@@ -14,6 +14,9 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.APoD.APoD
+            'Set before the window exists: Mono makes the window anew when ShowInTaskbar changes,
+            'and so would run APoD_Load a second time when APoD_Load sets it.
+            Me.MainForm.ShowInTaskbar = My.Settings.showInTaskBar
         End Sub
     End Class
 End Namespace
