@@ -132,14 +132,14 @@ Friend Module Program
         Return day
     End Function
 
-    'Answers the next message box with the button and gives back its caption.
+    'Answers the next message box with the button and gives back its caption and text.
     Function Answer(ByVal button As DialogResult, ByVal action As Action) As String
         Dim caption As String = Nothing
         Dim watch As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler watch.Tick, Sub()
                                    Dim box As Form = MessageBox()
                                    If box IsNot Nothing AndAlso caption Is Nothing Then
-                                       caption = box.Text
+                                       caption = box.Text & ": " & CStr(Field(box, "msgbox_text"))
                                        box.DialogResult = button
                                    End If
                                End Sub
