@@ -85,10 +85,6 @@ Namespace Mono.WebKit
             If view IsNot Nothing Then view.Text = HtmlEntity.DeEntitize(Html.DocumentNode.InnerText).Trim()
         End Sub
 
-        Friend Function Elements(ByVal nodes As IEnumerable(Of HtmlNode)) As ElementList
-            Return New ElementList(nodes.Select(Function(n) New Element(n, Me)))
-        End Function
-
         Public ReadOnly Property Url As String Implements IDocument.Url
             Get
                 Return address
@@ -119,7 +115,7 @@ Namespace Mono.WebKit
         End Function
 
         Public Function GetElementsByTagName(ByVal tagName As String) As IElementCollection Implements IDocument.GetElementsByTagName
-            Return Elements(Html.DocumentNode.Descendants(tagName.ToLowerInvariant()))
+            Return New ElementList(Html.DocumentNode.Descendants(tagName.ToLowerInvariant()).Select(Function(n) New Element(n, Me)))
         End Function
 
         Public Function CreateAttribute(ByVal name As String) As IAttribute Implements IDocument.CreateAttribute
@@ -191,9 +187,6 @@ Namespace Mono.WebKit
             node.SetAttributeValue(name, value)
         End Sub
 
-        Public Function HasAttribute(ByVal name As String) As Boolean Implements IElement.HasAttribute
-            Return node.Attributes.Contains(name)
-        End Function
 
         Public Property InnerText As String Implements IElement.InnerText
             Get
@@ -229,18 +222,14 @@ Namespace Mono.WebKit
             End Set
         End Property
 
-        Public ReadOnly Property TagName As String Implements IElement.TagName
-            Get
-                Return node.Name.ToUpperInvariant()
-            End Get
-        End Property
-
-        Public Function GetElementsByTagName(ByVal tagName As String) As IElementCollection Implements IElement.GetElementsByTagName
-            Return page.Elements(node.Descendants(tagName.ToLowerInvariant()))
-        End Function
-
         Public Function AppendChild(ByVal child As IElement) As IElement Implements IElement.AppendChild
             Return Nothing
+        End Function
+        Public Function GetElementsByTagName(ByVal tagName As String) As IElementCollection Implements IElement.GetElementsByTagName
+            Return Nothing
+        End Function
+        Public Function HasAttribute(ByVal name As String) As Boolean Implements IElement.HasAttribute
+            Return False
         End Function
         Public Sub Blur() Implements IElement.Blur
         End Sub
@@ -269,6 +258,7 @@ Namespace Mono.WebKit
         Public ReadOnly Property ScrollWidth As Integer Implements IElement.ScrollWidth
         Public Property Style As String Implements IElement.Style
         Public Property TabIndex As Integer Implements IElement.TabIndex
+        Public ReadOnly Property TagName As String Implements IElement.TagName
     End Class
 
     'A list of elements that Mono's HtmlElementCollection walks.
