@@ -1,7 +1,5 @@
 ' Part of the browser-engine stand-in (see WebBrowser.vb): the page as HtmlAgilityPack parsed it,
 ' with the DOM members that Mono's HtmlDocument, HtmlElement and HtmlElementCollection call.
-Imports System.Linq
-Imports System.Windows.Forms
 Imports HtmlAgilityPack
 
 Namespace Mono.WebKit

@@ -3,7 +3,6 @@
 ' parses it with HtmlAgilityPack and raises LoadStarted, LoadCommited and LoadFinished, and the
 ' control shows the document's text in a read-only TextBox. Members the program does not reach
 ' are left empty.
-Imports System.Linq
 Imports System.Net
 Imports System.Reflection
 Imports System.Runtime.Remoting
@@ -11,7 +10,6 @@ Imports System.Runtime.Remoting.Activation
 Imports System.Runtime.Remoting.Messaging
 Imports System.Runtime.Remoting.Proxies
 Imports System.Runtime.Remoting.Services
-Imports System.Windows.Forms
 
 Namespace Mono.WebKit
 
@@ -121,12 +119,6 @@ Namespace Mono.WebKit
         Public ReadOnly Property Navigation() As INavigation
             Get
                 Return CType(Proxy, INavigation)
-            End Get
-        End Property
-
-        Public ReadOnly Property Initialized() As Boolean
-            Get
-                Return True
             End Get
         End Property
 
