@@ -186,9 +186,7 @@ Module Server
                         line = reader.ReadLine()
                     End While
                     mail.AppendLine("----")
-                    SyncLock mailFile
-                        File.AppendAllText(mailFile, mail.ToString())
-                    End SyncLock
+                    File.AppendAllText(mailFile, mail.ToString())
                     Console.WriteLine("mail received:" & vbCrLf & mail.ToString())
                     mail.Clear()
                     writer.WriteLine("250 OK")
