@@ -37,7 +37,13 @@ Module Server
         Dim loop_ As New Thread(Sub()
                                     While True
                                         Dim client As TcpClient = listener.AcceptTcpClient()
-                                        ThreadPool.QueueUserWorkItem(Sub() serve(client))
+                                        ThreadPool.QueueUserWorkItem(Sub()
+                                                                         Try
+                                                                             serve(client)
+                                                                         Catch ex As Exception
+                                                                             Console.WriteLine("connection ended: " & ex.Message)
+                                                                         End Try
+                                                                     End Sub)
                                     End While
                                 End Sub)
         loop_.IsBackground = True
