@@ -13,7 +13,8 @@ Partial Public Class APoD
     Private Const SPIF_SENDWININICHANGE As Integer = &H2
 
     Public Const version As String = "1.2.0" 'APoD Version 1.2.0
-    Public estDate As Date = DateAdd(DateInterval.Hour, -7, Date.UtcNow) 'Estimated internet date (pacific date), taken from the time server if possible, else GMT minus 7 hours
+    Dim pacificZone As String = If(Environment.OSVersion.Platform = PlatformID.Unix, "America/Los_Angeles", "Pacific Standard Time") 'Pacific time zone, as Unix and Windows name it
+    Public estDate As Date = TimeZoneInfo.ConvertTimeBySystemTimeZoneId(Date.UtcNow, pacificZone) 'Estimated internet date (pacific date), taken from the time server if possible, else pacific time from GMT, with daylight saving
     Dim app_path As String = New FileInfo(Application.ExecutablePath).DirectoryName 'Application Location Path in FileInfo Format
     Dim vMoveForm As Boolean = False 'For MovingMainForm
     Dim voldmx As Integer 'Form Movement
@@ -52,7 +53,7 @@ Partial Public Class APoD
             wbrWebSite.Navigate(My.Settings.timeServer) 'Navigate to Date Site
 
             endTime = DateAdd(DateInterval.Second, 15, Date.Now) 'Get Date 15 seconds later (If internet is slow at client's end)
-            While wbrWebSite.ReadyState <> WebBrowserReadyState.Complete AndAlso CStr(Date.Now) <> CStr(endTime) 'Loop Start
+            While wbrWebSite.ReadyState <> WebBrowserReadyState.Complete AndAlso Date.Now < endTime 'Loop Start
                 Application.DoEvents()
             End While 'Loop End
 
@@ -73,7 +74,7 @@ Partial Public Class APoD
 
             'if the parsed date is before the first possible date, fall back to pacific time from GMT
             If (a_dtPicker.MinDate > estDate) Then
-                estDate = DateAdd(DateInterval.Hour, -7, Date.UtcNow) 'converts GMT to pacific time
+                estDate = TimeZoneInfo.ConvertTimeBySystemTimeZoneId(Date.UtcNow, pacificZone) 'converts GMT to pacific time
             End If
         Catch ex As Exception
             errorHandler("getInternetTime " & ex.Message)
@@ -95,20 +96,20 @@ Partial Public Class APoD
         mainPic.SizeMode = PictureBoxSizeMode.StretchImage
 
         endTime = DateAdd(DateInterval.Second, 3, Date.Now) 'Get Date 3 seconds later
-        While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+        While (Date.Now < endTime) 'Loop Start
             Application.DoEvents()
         End While 'Loop End
 
         If isOnline() = 2 Then 'if no internet connection
             a_Title.Text = "App was unable to connect to Internet! App might have been blocked by Firewall!"
             endTime = DateAdd(DateInterval.Second, 3, Date.Now) 'Get Date 3 seconds later
-            While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+            While (Date.Now < endTime) 'Loop Start
                 Application.DoEvents()
             End While 'Loop End
 
             a_Title.Text = "Please Wait..! Exiting APoD..!"
             endTime = DateAdd(DateInterval.Second, 3, Date.Now) 'Get Date 3 seconds later
-            While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+            While (Date.Now < endTime) 'Loop Start
                 Application.DoEvents()
             End While 'Loop End
             Me.Close() 'Close Form
@@ -125,7 +126,7 @@ Partial Public Class APoD
             Else 'if user choses, no or cancel
                 a_Title.Text = "Please Wait..! Restarting APoD..!"
                 endTime = DateAdd(DateInterval.Second, 3, Date.Now) 'Get Date 3 seconds later
-                While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+                While (Date.Now < endTime) 'Loop Start
                     Application.DoEvents()
                 End While 'Loop End
                 Application.Restart() 'Restart application
@@ -137,7 +138,7 @@ Partial Public Class APoD
             Else 'if no, exits app
                 a_Title.Text = "Please Wait..! Exiting APoD..!"
                 endTime = DateAdd(DateInterval.Second, 3, Date.Now) 'Get Date 3 seconds later
-                While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+                While (Date.Now < endTime) 'Loop Start
                     Application.DoEvents()
                 End While 'Loop End
                 Me.Close() 'close
@@ -157,20 +158,20 @@ Partial Public Class APoD
             email.Body = "Exception: " & body & vbCrLf & "userEmailID: " & My.Settings.userEmailID & vbCrLf & "Date.Now: " & Date.Now & vbCrLf & picUrl & vbCrLf & "estDate: " & estDate & vbCrLf & "GMT(UTC) Time: " & Date.UtcNow & vbCrLf & My.Computer.Info.OSFullName & vbCrLf & My.Computer.Info.OSVersion
 
             Dim emailClient As System.Net.Mail.SmtpClient = New System.Net.Mail.SmtpClient("smtp.india.com") 'creates smtp client
-            emailClient.Port = 25 'for no ssl, plain mode (non-encrypted) port
+            emailClient.Port = 587 'submission port, where the connection is encrypted with STARTTLS before signing in
             emailClient.Credentials = New System.Net.NetworkCredential("apod.reports@mail.example", "<SMTP_PASSWORD>") ' username/password authentication
-            emailClient.EnableSsl = False 'even false for No Ssl, but also change port
+            emailClient.EnableSsl = True 'encrypts the connection, so the credentials and the report are not sent in plain text
             emailClient.Send(email) 'send email
             a_Title.Text = "Thank you for support, I'll try to fix the problems in future release."
 
             endTime = DateAdd(DateInterval.Second, 3, Date.Now) 'Get Date 3 seconds later
-            While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+            While (Date.Now < endTime) 'Loop Start
                 Application.DoEvents()
             End While 'Loop End
 
             a_Title.Text = "Please Wait..! Restarting APoD..!"
             endTime = DateAdd(DateInterval.Second, 3, Date.Now) 'Get Date 3 seconds later
-            While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+            While (Date.Now < endTime) 'Loop Start
                 Application.DoEvents()
             End While 'Loop End
             Application.Restart() 'Restart Application
@@ -329,22 +330,24 @@ Partial Public Class APoD
     Public Function translateText(ByVal origText As String, ByVal newLang As String) As String
         Dim translatedText As String = origText
         Try
-            'navigating to google translate
-            wbrWebSite.Navigate("http://translate.google.com/?sl=auto&tl=" & newLang & "&q=" & origText)
-            While (wbrWebSite.ReadyState <> WebBrowserReadyState.Complete) 'Loop Start
+            'navigating to google translate, in a browser of its own, so that wbrWebSite and doc keep the picture's page
+            Dim translator As New WebBrowser
+            translator.Navigate("http://translate.google.com/?sl=auto&tl=" & newLang & "&q=" & Uri.EscapeDataString(origText))
+            While (translator.ReadyState <> WebBrowserReadyState.Complete) 'Loop Start
                 Application.DoEvents()
             End While 'Loop End
-            doc = wbrWebSite.Document 'reads the document into HTML Document
+            Dim translation As HtmlDocument = translator.Document 'reads the translation into HTML Document
 
             endTime = DateAdd(DateInterval.Second, 5, Date.Now) 'Get Date 5 seconds later
-            While (CStr(Date.Now) <> CStr(endTime)) 'Loop Start
+            While (Date.Now < endTime) 'Loop Start
                 Application.DoEvents()
             End While 'Loop End
 
             'Translating
-            If doc IsNot Nothing Then
-                translatedText = doc.GetElementById("result_box").InnerText 'for only translated text
+            If translation IsNot Nothing Then
+                translatedText = translation.GetElementById("result_box").InnerText 'for only translated text
             End If
+            translator.Dispose()
         Catch ex As Exception
             errorHandler("translateText " & ex.Message)
         End Try
@@ -467,7 +470,7 @@ Partial Public Class APoD
                 task = ""
             ElseIf fullscreen_mode Then
                 Using tmp = File.OpenRead(imgSavePath & "\" & title & ".jpg")
-                    highResPic = System.Drawing.Image.FromStream(tmp)
+                    highResPic = New Bitmap(System.Drawing.Image.FromStream(tmp)) 'a copy, as an image read from a stream needs the stream open
                 End Using
                 'clean former (temp) files
                 If My.Computer.FileSystem.FileExists(imgSavePath & "\" & title & ".jpg") Then
@@ -547,7 +550,7 @@ Partial Public Class APoD
             a_pb.Visible = False 'hide the progress bar
 
             Using tmp = File.OpenRead(app_path & "\temp.jpg") 'Standby Stream Set
-                pic = System.Drawing.Image.FromStream(tmp) 'Pic is Set
+                pic = New Bitmap(System.Drawing.Image.FromStream(tmp)) 'Pic is Set, as a copy that does not need the stream
             End Using  'Closes Stream Properly
             pic = setImgSize(pic, My.Settings.formSize.Width, My.Settings.formSize.Height) 'scaling it according to the form size
             highResPic = pic 'setting high resolution image, as it remains same
@@ -843,9 +846,9 @@ Partial Public Class APoD
     End Sub
 
     Private Sub wallpaperStrip_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles wallpaperStrip.Opening
-        If My.Computer.Info.OSFullName.Contains("7") OrElse My.Computer.Info.OSFullName.Contains("Vista") Then
-            FitToolStripMenuItem.Visible = True 'Supports for win7 or vista OS
-            FillToolStripMenuItem.Visible = True 'Supports for win7 or vista OS
+        If Environment.OSVersion.Version.Major >= 6 Then 'Vista and later
+            FitToolStripMenuItem.Visible = True 'Supports for vista OS and later
+            FillToolStripMenuItem.Visible = True 'Supports for vista OS and later
         Else
             FitToolStripMenuItem.Visible = False 'Not Supported for winXP OS
             FillToolStripMenuItem.Visible = False 'Not Supported for winXP OS
@@ -920,7 +923,7 @@ Partial Public Class APoD
             End Try
 
             If totalcrash = False Then 'Launch if not launched then another method
-                Shell("C:\Program Files(x86)\Internet Explorer\iexplore.exe https://apod-home.example/", AppWinStyle.NormalFocus)
+                Shell("C:\Program Files (x86)\Internet Explorer\iexplore.exe https://apod-home.example/", AppWinStyle.NormalFocus)
             End If
         Catch ex As Exception
         End Try

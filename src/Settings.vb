@@ -15,7 +15,7 @@ Public Class Settings
                 My.Settings.startWindows = True
             Else
                 Try
-                    regKey.DeleteValue("Start APoD")
+                    regKey.DeleteValue("Start APoD", False)
                     My.Settings.startWindows = False
                 Catch ex As Exception
                 End Try
@@ -104,7 +104,7 @@ Public Class Settings
 
             'Set Selected Language
             Dim objIndex As Integer = 0
-            For i As Integer = 0 To setLang.Items.Count
+            For i As Integer = 0 To setLang.Items.Count - 1
                 If (Split(setLang.Items.Item(i), ",")(0) = My.Settings.lang) Then
                     objIndex = i
                     Exit For
@@ -112,7 +112,7 @@ Public Class Settings
             Next
             setLang.SelectedIndex = objIndex
 
-            If (My.Computer.Info.OSFullName.Contains("7") OrElse My.Computer.Info.OSFullName.Contains("Vista")) Then
+            If (Environment.OSVersion.Version.Major >= 6) Then 'Vista and later
                 ' These must be added before SelectedItem is set, or a saved "Fit" or "Fill" mode
                 ' would not be found.
                 setWallpaperMode.Items.Add("Fit")

@@ -21,6 +21,7 @@ Public Class DialogTests
                    dialog.a_opacity.Value = 0.5D
                    dialog.a_width.Value = 700
                    dialog.setLang.SelectedItem = "de,German"
+                   Assert.Contains("ko,Korean", dialog.setLang.Items.Cast(Of String)())
                    dialog.saveSettings.PerformClick()
                    Assert.True(dialog.IsDisposed And main.IsDisposed)
                    Using run As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run")

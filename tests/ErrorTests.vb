@@ -48,6 +48,13 @@ Public Class ErrorTests
                    Fresh()
                    Dim main As Global.APoD.APoD = Start()
                    Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:9/")
+                   'A handler that runs past the end of a wait does not make the wait endless.
+                   Dim slow As New Windows.Forms.Timer With {.Interval = 500}
+                   AddHandler slow.Tick, Sub()
+                                             slow.Stop()
+                                             Threading.Thread.Sleep(4000)
+                                         End Sub
+                   slow.Start()
                    main.errorHandler("test failure")
                    Assert.True(main.IsDisposed)
                End Sub)

@@ -18,7 +18,7 @@ Public Class JobTests
                    Assert.Equal(New Point(40, 30), main.Location)
                    Assert.Equal(New Size(800, 533), main.mainPic.Image.Size)
                    Assert.Contains("<b>Explanation:</b> The sky as it stood on " & main.a_dtPicker.Value.ToString("MMMM d,", English), main.a_info.DocumentText)
-                   Assert.Contains("Image Credit: Stand-in Observatory", main.tipFileName.GetToolTip(main.mainPic))
+                   Assert.Contains("Image Credit & Copyright: Stand-in Observatory", main.tipFileName.GetToolTip(main.mainPic))
                End Sub)
     End Sub
 
@@ -213,6 +213,15 @@ Public Class JobTests
                    WaitFor(Function() main.a_Title.Text.StartsWith("[fr] "), 60)
                    Assert.Contains("[fr] Explanation: The sky as it stood on", main.a_info.DocumentText)
                    Assert.StartsWith("[fr] ", main.tipFileName.GetToolTip(main.mainPic))
+                   Assert.Contains("Image Credit & Copyright: Stand-in Observatory", main.tipFileName.GetToolTip(main.mainPic))
+                   'Save, after the translation, still reads the picture's page.
+                   Dim saved As String = Path.Combine(Pictures, "APoD - Sky of " & main.a_dtPicker.Value.ToString("MMMM d, yyyy", English) & ".jpg")
+                   File.Delete(saved)
+                   Raise(main.a_save, "Click")
+                   WaitFor(Function() CStr(Field(main, "task")) = "")
+                   Using picture As Image = Image.FromFile(saved)
+                       Assert.Equal(1440, picture.Width)
+                   End Using
                End Sub)
     End Sub
 

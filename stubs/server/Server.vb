@@ -1,15 +1,18 @@
 ' Stand-in for the hosts that the program names and this machine cannot reach: both mirrors of
 ' the picture site, the time page, the translator, google.com (HTTP, port 80) and the mail server
-' (SMTP, port 25). It listens on 127.0.0.1 only; the start command's hosts file points those
-' names here. Pages and pictures are made from the date asked; the translator only marks the text
-' with the target language, as no package translates.
+' (SMTP submission with STARTTLS, port 587). It listens on 127.0.0.1 only; the start command's
+' hosts file points those names here. Pages and pictures are made from the date asked; the
+' translator only marks the text with the target language, as no package translates.
 '   apod-stand-in-server.exe [--down HOST] [--mail FILE]
 '     --down HOST  that host answers 503 (the picture site is down, the internet is up)
 '     --mail FILE  where each mail received is appended (default /tmp/apod-mail.txt)
+' The mail server's certificate and key are /tmp/apod-smtp.pfx, which the start command makes.
 Imports System.Globalization
 Imports System.IO
 Imports System.Net
+Imports System.Net.Security
 Imports System.Net.Sockets
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Text
 Imports System.Threading
 
@@ -19,6 +22,7 @@ Module Server
     ReadOnly English As CultureInfo = CultureInfo.InvariantCulture
     Dim downHost As String = ""
     Dim mailFile As String = "/tmp/apod-mail.txt"
+    ReadOnly certFile As String = "/tmp/apod-smtp.pfx"
 
     Sub Main(ByVal args As String())
         For i As Integer = 0 To args.Length - 2
@@ -26,8 +30,8 @@ Module Server
             If args(i) = "--mail" Then mailFile = args(i + 1)
         Next
         Listen(80, AddressOf ServeHttp)
-        Listen(25, AddressOf ServeMail)
-        Console.WriteLine("stand-in server ready on 127.0.0.1:80 and :25")
+        Listen(587, AddressOf ServeMail)
+        Console.WriteLine("stand-in server ready on 127.0.0.1:80 and :587")
         Thread.Sleep(Timeout.Infinite)
     End Sub
 
@@ -121,7 +125,7 @@ Module Server
             If day.Day = 1 Then shown = "<iframe width=""960"" height=""540"" src=""https://www.youtube.com/embed/ap" & day.ToString("yyMMdd") & "?rel=0"" frameborder=""0""></iframe>"
             Return Page("APOD: " & day.ToString("yyyy MMMM d", English) & " - " & title,
                         "<center><h1>Astronomy Picture of the Day</h1>" & day.ToString("yyyy MMMM d", English) & "<br>" & shown & "</center>" &
-                        "<center><b>" & title & "</b><br><b>Image Credit:</b> Stand-in Observatory</center>" &
+                        "<center><b>" & title & "</b><br><b>Image Credit &amp; Copyright:</b> Stand-in Observatory</center>" &
                         "<p><b>Explanation:</b> The sky as it stood on " & day.ToString("MMMM d, yyyy", English) &
                         ". See also <a href=""ap" & day.AddDays(-1).ToString("yyMMdd") & ".html"">the day before</a>.</p>")
         End If
@@ -158,9 +162,11 @@ Module Server
     End Function
 
     '---------- SMTP ----------
+    'As a submission server does, it signs in no one before the connection is encrypted.
     Sub ServeMail(ByVal client As TcpClient)
         Using client
-            Dim stream As NetworkStream = client.GetStream()
+            Dim stream As Stream = client.GetStream()
+            Dim secure As Boolean = False
             Dim reader As New StreamReader(stream, Encoding.ASCII)
             Dim writer As New StreamWriter(stream, Encoding.ASCII) With {.AutoFlush = True, .NewLine = vbCrLf}
             Dim mail As New StringBuilder()
@@ -169,7 +175,16 @@ Module Server
             While line IsNot Nothing
                 Dim command As String = line.ToUpperInvariant()
                 If command.StartsWith("EHLO") Then
-                    writer.WriteLine("250-smtp stand-in" & vbCrLf & "250-AUTH LOGIN PLAIN" & vbCrLf & "250 OK")
+                    writer.WriteLine("250-smtp stand-in" & vbCrLf & If(secure, "250-AUTH LOGIN PLAIN", "250-STARTTLS") & vbCrLf & "250 OK")
+                ElseIf command = "STARTTLS" AndAlso Not secure Then
+                    writer.WriteLine("220 Ready to start TLS")
+                    stream = New SslStream(stream)
+                    CType(stream, SslStream).AuthenticateAsServer(New X509Certificate2(certFile, ""))
+                    reader = New StreamReader(stream, Encoding.ASCII)
+                    writer = New StreamWriter(stream, Encoding.ASCII) With {.AutoFlush = True, .NewLine = vbCrLf}
+                    secure = True
+                ElseIf command.StartsWith("AUTH") AndAlso Not secure Then
+                    writer.WriteLine("530 Must issue a STARTTLS command first")
                 ElseIf command = "AUTH LOGIN" Then
                     writer.WriteLine("334 VXNlcm5hbWU6")
                     mail.AppendLine("User: " & Encoding.UTF8.GetString(Convert.FromBase64String(reader.ReadLine())))
