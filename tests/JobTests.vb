@@ -63,13 +63,7 @@ Public Class JobTests
         UI.Run(Sub()
                    Fresh()
                    Dim main As Global.APoD.APoD = Start()
-                   Dim saved As String = Path.Combine(Pictures, "APoD - " & main.a_Title.Text & ".jpg")
-                   File.Delete(saved)
-                   Raise(main.a_save, "Click")
-                   WaitFor(Function() CStr(Field(main, "task")) = "")
-                   Using picture As Image = Image.FromFile(saved)
-                       Assert.Equal(1440, picture.Width)
-                   End Using
+                   SavesTheLargerPicture(main, main.a_Title.Text)
                End Sub)
     End Sub
 
@@ -215,13 +209,7 @@ Public Class JobTests
                    Assert.StartsWith("[fr] ", main.tipFileName.GetToolTip(main.mainPic))
                    Assert.Contains("Image Credit & Copyright: Stand-in Observatory", main.tipFileName.GetToolTip(main.mainPic))
                    'Save, after the translation, still reads the picture's page.
-                   Dim saved As String = Path.Combine(Pictures, "APoD - Sky of " & main.a_dtPicker.Value.ToString("MMMM d, yyyy", English) & ".jpg")
-                   File.Delete(saved)
-                   Raise(main.a_save, "Click")
-                   WaitFor(Function() CStr(Field(main, "task")) = "")
-                   Using picture As Image = Image.FromFile(saved)
-                       Assert.Equal(1440, picture.Width)
-                   End Using
+                   SavesTheLargerPicture(main, "Sky of " & main.a_dtPicker.Value.ToString("MMMM d, yyyy", English))
                End Sub)
     End Sub
 

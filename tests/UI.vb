@@ -132,6 +132,17 @@ Friend Module Program
         Return day
     End Function
 
+    'Clicks Save and checks that the larger picture is saved in Pictures under the title.
+    Sub SavesTheLargerPicture(ByVal main As Global.APoD.APoD, ByVal title As String)
+        Dim saved As String = Path.Combine(Pictures, "APoD - " & title & ".jpg")
+        File.Delete(saved)
+        Raise(main.a_save, "Click")
+        WaitFor(Function() CStr(Field(main, "task")) = "")
+        Using picture As Image = Image.FromFile(saved)
+            Assert.Equal(1440, picture.Width)
+        End Using
+    End Sub
+
     'Answers the next message box with the button and gives back its caption and text.
     Function Answer(ByVal button As DialogResult, ByVal action As Action) As String
         Dim caption As String = Nothing
