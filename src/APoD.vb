@@ -239,8 +239,8 @@ Partial Public Class APoD
             'ERROR CHECKER
             Dim checkID As String = "" 'querry string via IDS
             If doc IsNot Nothing Then 'if document loads, then lets check for Error (Error Id = whatToTry Meaning Pic Or Date Missing)
-                For Each allY As HtmlElement In doc.GetElementsByTagName("h2")
-                    checkID = allY.GetAttribute("id") 'stores any possible id which might match the string from all available h2 tags
+                For Each allH2 As HtmlElement In doc.GetElementsByTagName("h2")
+                    checkID = allH2.GetAttribute("id") 'stores any possible id which might match the string from all available h2 tags
                     If InStr(checkID, "whatToTry") Then 'if checked id matches with Error
                         isError = True
                         Exit For
@@ -913,16 +913,16 @@ Partial Public Class APoD
 
     'Open the app's homepage in Internet Explorer
     Private Sub a_MainTitle_Click(sender As System.Object, e As System.EventArgs) Handles a_MainTitle.Click
-        Dim totalcrash As Boolean = False 'Flag for launch state
+        Dim launched As Boolean = False 'Flag for launch state
         Try
             Try 'First, default Program Files location
                 Shell("C:\Program Files\Internet Explorer\iexplore.exe https://apod-home.example/", AppWinStyle.NormalFocus)
-                totalcrash = True
+                launched = True
             Catch ex As Exception 'Failed default Launch
-                totalcrash = False
+                launched = False
             End Try
 
-            If totalcrash = False Then 'Launch if not launched then another method
+            If launched = False Then 'Launch if not launched then another method
                 Shell("C:\Program Files (x86)\Internet Explorer\iexplore.exe https://apod-home.example/", AppWinStyle.NormalFocus)
             End If
         Catch ex As Exception
