@@ -153,7 +153,7 @@ Partial Public Class APoD
             Dim email As System.Net.Mail.MailMessage = New System.Net.Mail.MailMessage 'creates email MailMessage object
             email.From = New System.Net.Mail.MailAddress("apod.reports@mail.example") 'email from id
             email.To.Add("apod.reports@mail.example") 'email to id. add(s) here to allow multiple recepients
-            email.Subject = "Unexpected Error! APoD - IxveMex " & version & " " & My.Computer.Name.ToString() 'subject of the email
+            email.Subject = "Unexpected Error! APoD - IxveMex " & version & " " & My.Computer.Name 'subject of the email
             'assign message to email body
             email.Body = "Exception: " & body & vbCrLf & "userEmailID: " & My.Settings.userEmailID & vbCrLf & "Date.Now: " & Date.Now & vbCrLf & picUrl & vbCrLf & "estDate: " & estDate & vbCrLf & "GMT(UTC) Time: " & Date.UtcNow & vbCrLf & My.Computer.Info.OSFullName & vbCrLf & My.Computer.Info.OSVersion
 
@@ -537,11 +537,11 @@ Partial Public Class APoD
         Dim totalBytes As Double
         Dim percentage As Double
 
-        bytesIn = Double.Parse(e.BytesReceived.ToString())
-        totalBytes = Double.Parse(e.TotalBytesToReceive.ToString())
+        bytesIn = e.BytesReceived
+        totalBytes = e.TotalBytesToReceive
         percentage = bytesIn / totalBytes * 100
 
-        a_pb.Value = Int32.Parse(Math.Truncate(percentage).ToString())
+        a_pb.Value = CInt(Math.Truncate(percentage))
     End Sub
 
     'When everything stops downloading
@@ -764,10 +764,8 @@ Partial Public Class APoD
         Dim movemy As Integer 'moving now
 
         If vMoveForm Then
-            Dim nowX As Integer = MousePosition.X
-            Dim nowY As Integer = MousePosition.Y
-            movemx = voldmx - nowX
-            movemy = voldmy - nowY
+            movemx = voldmx - MousePosition.X
+            movemy = voldmy - MousePosition.Y
             Me.Location = New Point(voldfx - movemx, voldfy - movemy)
         End If
     End Sub
